@@ -19,7 +19,7 @@ Module Tisk_vysledku
         PrintLine(1, "Název projektu: ", Nazev_Projektu)
         Dim Typ_Vypoctu As String
         If Tisk_zkracene Then
-            Typ_Vypoctu = "Výpočet paraelních odporů"
+            Typ_Vypoctu = "Výpočet paralelních odporů"
         Else
             Typ_Vypoctu = "Výpočet zemních odporů"
         End If
@@ -81,9 +81,9 @@ Module Tisk_vysledku
                                 Case 4
                                     Print(1, " tvar U")
                                 Case 5
-                                    Print(1, " var T")
+                                    Print(1, " tvar T")
                                 Case 6
-                                    Print(1, "k říž")
+                                    Print(1, " kříž")
                             End Select
                             PrintLine(1, ", maximální rozměry:" & Str(Zemnice(n_z).Rozmer_3) & " x " & Str(Zemnice(n_z).Rozmer_4) & " m")
                             PrintLine(1, "rozteče výstuže: ve směru X =" & Str(Zemnice(n_z).Rozmer_5) & " m, ve směru Y =" & Str(Zemnice(n_z).Rozmer_6) & " m")
